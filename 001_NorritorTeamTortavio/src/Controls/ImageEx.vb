@@ -1,0 +1,176 @@
+Imports System.Drawing.Imaging
+Imports System.Threading
+Imports System.Runtime.InteropServices
+
+Namespace Controls
+
+	Class ImageEx
+		Inherits PictureBox
+		Private currentBitmap As Bitmap
+		Private bitmapBytes As Byte()
+		Private resultBytes As Byte()
+		Private bytesCount, imageWidth, imageHeight As Integer
+		Private bitmapBound As Rectangle = Rectangle.Empty
+
+		Public Sub New()
+			MyBase.New()
+		End Sub
+
+		Public Shadows Property Image() As Image
+			Get
+				Return MyBase.Image
+			End Get
+			Set(ByVal value As Image)
+				MyBase.Image = value
+				currentBitmap = CType(value, Bitmap)
+				' Only the first non-null image is captured. Later assignments, including each
+				' frame from ShowImage, skip this because bitmapBytes is already set.
+				If value IsNot Nothing AndAlso bitmapBytes Is Nothing Then
+					Initialize()
+					If Not Me.DesignMode Then
+						' At run time the picture is cleared after capture, so the effect starts
+						' from an empty box. The designer keeps showing it.
+						MyBase.Image = Nothing
+					End If
+				End If
+			End Set
+		End Property
+
+		Private Sub Initialize()
+			Dim b As New Bitmap(Me.Image)
+			imageWidth = Me.Image.Width
+			imageHeight = Me.Image.Height
+			bitmapBound = New Rectangle(0, 0, imageWidth, imageHeight)
+
+
+			' This assumes 4 bytes per pixel and no row padding. A 100x50 image gives 20,000
+			' bytes.
+			bytesCount = Me.Image.Width * Me.Image.Height * 4
+			bitmapBytes = New Byte(bytesCount - 1) {}
+			Dim bmpData As BitmapData = b.LockBits(bitmapBound, ImageLockMode.ReadOnly, b.PixelFormat)
+			Dim scanA As IntPtr = bmpData.Scan0
+			Marshal.Copy(scanA, bitmapBytes, 0, bytesCount)
+			b.UnlockBits(bmpData)
+			b.Dispose()
+		End Sub
+
+		Public Sub ShowEffect(ByVal effect As ImageEffects)
+			If bitmapBytes Is Nothing Then Return
+			Dim t As New Thread(New ParameterizedThreadStart(AddressOf doWork))
+			t.Start(effect)
+		End Sub
+
+		Private Delegate Sub ShowImageCallback()
+
+		Private Sub ShowImage()
+			' doWork runs on its own thread. Invoke waits, so each frame is drawn before the
+			' worker copies more pixels.
+			If Me.InvokeRequired = True Then
+				Dim cb As New ShowImageCallback(AddressOf Me.ShowImage)
+				Me.Invoke(cb)
+			Else
+				Dim bx As New Bitmap(imageWidth, imageHeight)
+				Dim bmpData As BitmapData = bx.LockBits(bitmapBound, ImageLockMode.WriteOnly, bx.PixelFormat)
+				Dim scanA As IntPtr = bmpData.Scan0
+				Marshal.Copy(resultBytes, 0, scanA, bytesCount)
+				bx.UnlockBits(bmpData)
+				Me.Image = bx
+				Application.DoEvents()
+			End If
+		End Sub
+
+		Private Sub doWork(ByVal data As Object)
+			Dim effect As ImageEffects = DirectCast(data, ImageEffects)
+			resultBytes = New Byte(bytesCount - 1) {}
+			Dim rand As New Random(DateTime.Now.Millisecond)
+			Dim coun As Integer = 0
+			Select Case effect
+				Case ImageEffects.Sand
+					' The box refreshes about 500 times whatever the size: 5,000 pixels gives a
+					' frame every 10. Max keeps the divisor at least 1 for images under 500
+					' pixels.
+					coun = Math.Max(1, imageWidth * imageHeight \ 500)
+					Dim bb As Integer() = New Integer(imageWidth * imageHeight - 1) {}
+					Dim num As Integer = 0
+					For i As Integer = 0 To bb.Length - 1
+						bb(i) = i * 4
+					Next i
+					num = bb.Length
+					Do
+						' This picks an unrevealed offset and moves the last one into its slot, so
+						' every pixel is copied exactly once.
+						Dim id As Integer = rand.[Next](0, num)
+						CopyPixel(bb(id))
+						num -= 1
+						bb(id) = bb(num)
+						If num Mod coun = 0 Then
+							ShowImage()
+						End If
+					Loop While num > 0
+				Case ImageEffects.UpDown
+					For i As Integer = 0 To imageHeight - 1
+						CopyRow(i)
+						ShowImage()
+					Next i
+				Case ImageEffects.DownUp
+					For i As Integer = imageHeight - 1 To 0 Step -1
+						CopyRow(i)
+						ShowImage()
+					Next i
+
+				Case ImageEffects.LeftRight
+					For i As Integer = 0 To imageWidth - 1
+						CopyColumn(i)
+						ShowImage()
+					Next i
+				Case ImageEffects.RightLeft
+					For i As Integer = imageWidth - 1 To 0 Step -1
+						CopyColumn(i)
+						ShowImage()
+					Next i
+				Case ImageEffects.Test
+					Test()
+
+
+			End Select
+
+		End Sub
+
+		Private Sub Test()
+			resultBytes = New Byte(bytesCount - 1) {}
+			Dim c As Integer = 30
+			For tc As Integer = 0 To c - 1
+				' Thirty interleaved passes show rows 0, 30, 60..., then 1, 31, 61..., until every
+				' row is shown.
+				For i As Integer = tc To imageHeight - 1 Step c
+					CopyRow(i)
+					ShowImage()
+				Next i
+
+			Next tc
+		End Sub
+
+
+		Private Sub CopyPixel(ByVal pixelNumber As Integer)
+			Array.Copy(bitmapBytes, pixelNumber, resultBytes, pixelNumber, 4)
+		End Sub
+
+		Private Sub CopyPixel(ByVal col As Integer, ByVal row As Integer)
+			CopyPixel(row * imageWidth * 4 + col * 4)
+		End Sub
+
+		Private Sub CopyRow(ByVal row As Integer)
+			For i As Integer = 0 To imageWidth - 1
+				CopyPixel(i, row)
+
+			Next i
+		End Sub
+
+		Private Sub CopyColumn(ByVal col As Integer)
+			For i As Integer = 0 To imageHeight - 1
+				CopyPixel(col, i)
+			Next i
+		End Sub
+
+	End Class
+End Namespace

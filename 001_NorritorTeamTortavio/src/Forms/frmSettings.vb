@@ -1,0 +1,35 @@
+Namespace Forms
+Friend Partial Class frmSettings
+    Public Sub New()
+        InitializeComponent()
+        Me.Icon = Drawing.Icon.FromHandle(Global.Norritor.Team.Tortavio.Properties.Resources.settings.GetHicon())
+    End Sub
+
+    Private Sub labelReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Writes to the bound settings, so the pickers and overlay box refresh through their
+        ' bindings; options on the second tab stay unchanged.
+        With Global.Norritor.Team.Tortavio.Properties.Settings.Default
+            .BackColor = Color.White
+            .ForeColor = Color.Blue
+            .GridColor = Color.Silver
+            .BlockColor = Color.LightGray
+            .ValueColor = Color.Black
+            .HintColor = Color.Green
+            .OneValueCellColor = Color.FromArgb(204, 255, 153)
+            .CurrentCellFrameColor = Color.Red
+            .Overley = True
+        End With
+    End Sub
+
+    Private Sub labelReset_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        labelReset.Font = New Font(labelReset.Font, FontStyle.Underline)
+        labelReset.ForeColor = Color.Red
+    End Sub
+
+    Private Sub labelReset_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Restores the regular font and Navy colour the designer gives the label.
+        labelReset.Font = New Font(labelReset.Font, FontStyle.Regular)
+        labelReset.ForeColor = Color.Navy
+    End Sub
+End Class
+End Namespace
