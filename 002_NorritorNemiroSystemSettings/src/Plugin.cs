@@ -7,7 +7,7 @@ using System.Net.Mail;
 
 namespace Norritor.Nemiro.SystemSettings
 {
-    [PluginType(PluginType.TeamPlugin)]
+    [PluginType(PluginType.Tools)]
     public class Plugin : NorritorTeamPlugin
     {
         private ToolStripMenuItem MenuSettings;

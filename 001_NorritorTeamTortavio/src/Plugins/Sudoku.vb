@@ -78,24 +78,24 @@ Namespace Plugins
         Public Overrides Function Image(ByVal size As ImageSize) As Bitmap
             Dim s As System.Drawing.Size = System.Drawing.Size.Empty
             Select Case size
-                Case Norritor.Team.Core.ImageSize.Image16
+                Case ImageSize.Small
                     ' The 16-pixel icon uses its own resource instead of being scaled.
                     Return App16
-                Case Norritor.Team.Core.ImageSize.Image24
+                Case ImageSize.Normal
                     s = New System.Drawing.Size(24, 24)
-                Case Norritor.Team.Core.ImageSize.Image32
+                Case ImageSize.Large
                     s = New System.Drawing.Size(32, 32)
-                Case Norritor.Team.Core.ImageSize.Image48
+                Case ImageSize.Great
                     s = New System.Drawing.Size(48, 48)
             End Select
 
-            ' Other sizes get a new bitmap scaled from App64 on every call, e.g. Image32 gives a
+            ' Other sizes get a new bitmap scaled from App64 on every call, e.g. Large gives a
             ' 32 by 32 copy.
             Return New Bitmap(App64, s)
         End Function
 
         'Инициализация свойств приложения
-        Public Overrides Sub InitProperty(ByVal propHelper As Norritor.Team.Core.IPropHelper)
+        Public Overrides Sub InitProperty(ByVal propHelper As IPropHelper)
             ' The form only lends its tab control to the base call and is disposed as soon as that
             ' call returns.
             Using frm As New frmSettings

@@ -9,7 +9,7 @@ namespace Norritor.Team.Controls
     [Serializable]
     [DefaultEvent("ColorChanged"), DefaultProperty("Value")]
     [Description("Контрол для выбора цвета по клику мыши.")]
-    [ToolboxBitmap(typeof(Norritor.Team.IAppHelper), "Norritor.Team.Core.Resources.window_colors.bmp")]
+    [ToolboxBitmap(typeof(IAppHelper), "Norritor.Team.Core.Resources.window_colors.bmp")]
     public class ColorPeacker : System.Windows.Forms.Control, INotifyPropertyChanged
     {
         int offset = 3;
@@ -25,6 +25,11 @@ namespace Norritor.Team.Controls
             add { colorChanged = (EventHandler)Delegate.Combine(colorChanged, value); }
             remove { colorChanged = (EventHandler)Delegate.Remove(colorChanged, value); }
         }
+
+        /// <summary>
+        /// Raised with ColorChanged: a simple Binding on Value follows an event of this name.
+        /// </summary>
+        public event EventHandler ValueChanged;
 
         public ColorPeacker()
         {
@@ -69,6 +74,8 @@ namespace Norritor.Team.Controls
                     _Value = value;
                     Invalidate();
                     OnColorChanged(EventArgs.Empty);
+                    if (ValueChanged != null)
+                        ValueChanged(this, EventArgs.Empty);
                     OnPropertyChanged(new PropertyChangedEventArgs("Value"));
                 }
             }

@@ -11,7 +11,7 @@ namespace Norritor.Team.Controls
 {
     [Serializable]
     [DefaultEvent("ValueChanged"), DefaultProperty("Value")]
-    [ToolboxBitmap(typeof(Norritor.Team.IAppHelper),"Norritor.Team.Core.Resources.progress.bmp")]
+    [ToolboxBitmap(typeof(IAppHelper),"Norritor.Team.Core.Resources.progress.bmp")]
     public class ProgressBar:Control
     {
         private int _Minimum;
