@@ -6,8 +6,8 @@ Friend Partial Class frmSettings
     End Sub
 
     Private Sub labelReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Writes to the bound settings, so the pickers and overlay box refresh through their
-        ' bindings; options on the second tab stay unchanged.
+        ' Writes to the bound settings, then the pickers and overlay box read them back through
+        ' their bindings; options on the second tab stay unchanged.
         With Global.Norritor.Team.Tortavio.Properties.Settings.Default
             .BackColor = Color.White
             .ForeColor = Color.Blue
@@ -19,6 +19,11 @@ Friend Partial Class frmSettings
             .CurrentCellFrameColor = Color.Red
             .Overley = True
         End With
+        For Each c As Control In tabPage1.Controls
+            For Each b As Binding In c.DataBindings
+                b.ReadValue()
+            Next
+        Next
     End Sub
 
     Private Sub labelReset_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)

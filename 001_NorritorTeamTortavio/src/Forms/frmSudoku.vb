@@ -30,6 +30,12 @@ Namespace Forms
             menuSolve.Visible = m_Settings.MenuSolve
             menuOneStep.Visible = m_Settings.MenuOneStep
             mnuStartAgain.Visible = m_Settings.MenuStartAgain
+            ' The board's binding of the changed setting reads it (Mono's Binding does not follow
+            ' PropertyChanged).
+            Dim binding As Binding = Game.DataBindings(e.PropertyName)
+            If binding IsNot Nothing Then
+                binding.ReadValue()
+            End If
             ' Once a game is marked hinted it stays so. Turning an assist setting on mid-game
             ' marks it, but turning it off does not clear it.
             If Not isHint Then

@@ -393,7 +393,11 @@ namespace Norritor.Team.Core
             {
                 throw new ArgumentNullException("propertyTabControl");
             }
-            foreach (TabPage page in propertyTabControl.TabPages)
+            // A copy is walked, since adding a page to the host's control takes it out of this
+            // collection.
+            TabPage[] pages = new TabPage[propertyTabControl.TabPages.Count];
+            ((System.Collections.ICollection)propertyTabControl.TabPages).CopyTo(pages, 0);
+            foreach (TabPage page in pages)
             {
                 // Each page of the plugin's tab control is added to the host's property tab
                 // control.
