@@ -31,6 +31,16 @@ namespace Norritor.Nemiro.SystemSettings.Properties
         }
 
         /// <summary>
+        ///   Перезаписывает свойство CurrentUICulture текущего потока для всех
+        ///   обращений к ресурсу с помощью этого класса ресурса со строгой типизацией.
+        /// </summary>
+        internal static global::System.Globalization.CultureInfo Culture
+        {
+            get { return resourceCulture; }
+            set { resourceCulture = value; }
+        }
+
+        /// <summary>
         ///   Ищет локализованный ресурс типа System.Drawing.Bitmap.
         /// </summary>
         internal static System.Drawing.Bitmap logo

@@ -242,10 +242,12 @@ Namespace Games.Sudoku
             Dim col As Integer = index Mod 9, row As Integer = index \ 9
             Dim used As Integer = 0
             For k As Integer = 0 To 8
-                used = used Or (1 << grid(row * 9 + k)) Or (1 << grid(k * 9 + col))
-                used = used Or (1 << grid(((row \ 3) * 3 + k \ 3) * 9 + (col \ 3) * 3 + k Mod 3))
+                Dim r As Integer = row * 9 + k, c As Integer = k * 9 + col
+                Dim b As Integer = ((row \ 3) * 3 + k \ 3) * 9 + (col \ 3) * 3 + k Mod 3
+                If r <> index Then used = used Or (1 << grid(r))
+                If c <> index Then used = used Or (1 << grid(c))
+                If b <> index Then used = used Or (1 << grid(b))
             Next
-            used = used And Not (1 << grid(index))
             Return &H3FE And Not used
         End Function
 
