@@ -118,7 +118,7 @@ namespace NorritorHost
             base.OnFormClosed(e);
         }
 
-        public Form Container { get { return this; } }
+        public new Form Container { get { return this; } }
         public MenuStrip MainMenu { get { return mainMenu; } }
         public StatusStrip StatusBar { get { return statusBar; } }
         public ToolStrip ToolBar { get { return toolBar; } }

@@ -169,7 +169,11 @@ Namespace Forms
 			End If
 			' Expects the host toolbar's parent to be a ToolStripPanel, or the cast throws.
 			CType(AppHelper.ToolBar.Parent,ToolStripPanel).Controls.Remove(toolStrip1)
-			' Persists settings, including the record table.
+			' Persists settings, including the record table. Mono saves a setting still at its
+			' default as an empty value unless it is assigned, so each one is assigned first.
+			For Each value As Configuration.SettingsPropertyValue In m_Settings.PropertyValues
+				value.PropertyValue = value.PropertyValue
+			Next
 			m_Settings.Save()
 		End Sub
 
