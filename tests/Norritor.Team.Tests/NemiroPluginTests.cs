@@ -24,7 +24,9 @@ namespace Norritor.Team.Tests
 
     public class NemiroPluginTests
     {
-        static ToolStripMenuItem AddSettingsMenu(TestHost host)
+        // The host's Manager ▸ mnuSettings item with the plugin activated on it, and child open as
+        // an MDI child of the host window.
+        static ToolStripMenuItem ActivateWithChild(TestHost host, Form child)
         {
             ToolStripMenuItem manager = new ToolStripMenuItem("Сервис");
             manager.Tag = "Manager";
@@ -32,6 +34,9 @@ namespace Norritor.Team.Tests
             settings.Name = "mnuSettings";
             manager.DropDownItems.Add(settings);
             host.Menu.Items.Add(manager);
+            new Plugin(host).Activate();
+            child.MdiParent = host.Window;
+            child.Show();
             return settings;
         }
 
@@ -40,11 +45,8 @@ namespace Norritor.Team.Tests
         {
             using (TestHost host = TestHost.Show())
             {
-                ToolStripMenuItem menu = AddSettingsMenu(host);
-                new Plugin(host).Activate();
                 frmSettings window = new frmSettings();
-                window.MdiParent = host.Window;
-                window.Show();
+                ToolStripMenuItem menu = ActivateWithChild(host, window);
                 menu.PerformClick();
                 menu.PerformClick();
                 Assert.Equal(2, window.Tabs.TabPages.Count);
@@ -61,12 +63,7 @@ namespace Norritor.Team.Tests
         {
             using (TestHost host = TestHost.Show())
             {
-                ToolStripMenuItem menu = AddSettingsMenu(host);
-                new Plugin(host).Activate();
-                Form other = new Form();
-                other.MdiParent = host.Window;
-                other.Show();
-                menu.PerformClick();
+                ActivateWithChild(host, new Form()).PerformClick();
                 Assert.Single(host.Window.MdiChildren);
             }
         }

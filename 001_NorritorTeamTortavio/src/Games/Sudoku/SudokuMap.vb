@@ -423,7 +423,6 @@ Namespace Games.Sudoku
 
         Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
             MyBase.OnPaintBackground(e)
-            If Cells.Count <> 81 Then Return
             Dim g As Graphics = e.Graphics
             Using brush As New SolidBrush(BlockColor)
                 For b As Integer = 0 To 8 Step 2
@@ -449,7 +448,6 @@ Namespace Games.Sudoku
 
         Protected Overrides Sub OnPaint(ByVal pe As PaintEventArgs)
             MyBase.OnPaint(pe)
-            If Cells.Count <> 81 Then Return
             Dim g As Graphics = pe.Graphics
             Dim grid As Integer() = GetGrid()
             Using format As New StringFormat(), _
