@@ -2,6 +2,8 @@ using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
+using System.Reflection;
+using System.Threading;
 using System.Windows.Forms;
 using Norritor.Team.Controls;
 using Xunit;
@@ -15,6 +17,7 @@ namespace Norritor.Team.Tests
             public List<Keys> Keys = new List<Keys>();
             protected override void OnKeyDown(KeyEventArgs e) { Keys.Add(e.KeyCode); }
             public void ClickAt(Point point) { OnMouseClick(new MouseEventArgs(MouseButtons.Left, 1, point.X, point.Y, 0)); }
+            public void Dispatch(Message m) { WndProc(ref m); }
         }
 
         [Fact]
@@ -68,8 +71,24 @@ namespace Norritor.Team.Tests
                 map.Focus();
                 Application.DoEvents();
                 Assert.False(map.PreFilterMessage(ref m));
+                // The message then goes on to the board, which raises no second KeyDown.
+                map.Dispatch(Message.Create(map.Handle, 256, new IntPtr((int)Keys.D5), IntPtr.Zero));
                 Assert.Equal(Keys.D5, Assert.Single(map.Keys));
             }
+        }
+
+        [Fact]
+        public void DisposedMapIsNotKeptByItsMessageFilter()
+        {
+            WeakReference map = null;
+            // Made on a thread of its own, so that no stack of a live thread still points at it.
+            Thread maker = new Thread(delegate () { Map made = new Map(); made.Dispose(); map = new WeakReference(made); });
+            maker.Start();
+            maker.Join();
+            GC.Collect();
+            GC.WaitForPendingFinalizers();
+            GC.Collect();
+            Assert.False(map.IsAlive);
         }
     }
 
@@ -85,7 +104,7 @@ namespace Norritor.Team.Tests
         {
             ColorPeacker peacker = new ColorPeacker();
             List<string> raised = new List<string>();
-            peacker.ColorChanged += delegate { raised.Add("Color"); };
+            peacker.ColorChanged += delegate (object sender, EventArgs e) { Assert.Same(peacker, sender); raised.Add("Color"); };
             peacker.PropertyChanged += delegate (object sender, PropertyChangedEventArgs e) { raised.Add(e.PropertyName); };
             peacker.Value = Color.Red;
             peacker.Value = Color.Red;
@@ -131,6 +150,38 @@ namespace Norritor.Team.Tests
             bar.Value = 10;
             bar.Value = 10;
             Assert.Equal(1, raised);
+        }
+
+        [Fact]
+        public void FlareTouchesBarOnlyOnItsThreadAndStopsWithIt()
+        {
+            Norritor.Team.Controls.ProgressBar bar = new Norritor.Team.Controls.ProgressBar();
+            System.Windows.Forms.Timer flareTimer = (System.Windows.Forms.Timer)typeof(Norritor.Team.Controls.ProgressBar).GetField("m_flareTimer", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(bar);
+            using (Form form = new Form())
+            {
+                form.Controls.Add(bar);
+                bar.Value = 50;
+                form.Show();
+                bar.Refresh();
+                // The flare runs on a thread of its own, as the flare timer starts it.
+                Exception failure = null;
+                Thread flare = new Thread(delegate ()
+                {
+                    try { typeof(Norritor.Team.Controls.ProgressBar).GetMethod("DoShowFlare", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(bar, null); }
+                    catch (TargetInvocationException e) { failure = e.InnerException; }
+                });
+                Control.CheckForIllegalCrossThreadCalls = true;
+                try
+                {
+                    flare.Start();
+                    while (flare.IsAlive)
+                        Application.DoEvents();
+                }
+                finally { Control.CheckForIllegalCrossThreadCalls = false; }
+                Assert.Null(failure);
+                Assert.True(flareTimer.Enabled);
+            }
+            Assert.False(flareTimer.Enabled);
         }
     }
 }

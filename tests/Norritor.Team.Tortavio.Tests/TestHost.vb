@@ -98,10 +98,8 @@ Friend Class TestBoard
         OnMouseClick(New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y + 5, 0))
     End Sub
 
-    ' A key reaches the board twice, as under Mono: through Map's message filter and by dispatch.
+    ' A key reaches the board once, as Map's message filter raises it.
     Public Sub Press(ByVal key As Keys)
-        Dim m As Message = Message.Create(IntPtr.Zero, 256, New IntPtr(key), IntPtr.Zero)
-        PreFilterMessage(m)
         OnKeyDown(New KeyEventArgs(key))
     End Sub
 

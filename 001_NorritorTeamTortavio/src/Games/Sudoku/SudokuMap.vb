@@ -404,7 +404,7 @@ Namespace Games.Sudoku
                 Case Else
                     Return
             End Select
-            'Map передает одно нажатие дважды: повтор ничего не меняет.
+            'Та же цифра ничего не меняет.
             If value = m_Current.Value Then Return
             Dim index As Integer = Cells.IndexOf(m_Current)
             If value <> 0 AndAlso DisableInvalidValue AndAlso (Candidates(GetGrid(), index) And (1 << value)) = 0 Then Return

@@ -108,10 +108,14 @@ namespace Norritor.Team.Controls
             base.OnPaint(e);
             Rectangle bond = new Rectangle(0, 0,this.Width-1,this.Height-1);
             Rectangle valueRct = new Rectangle(offset, offset, this.Width - offset * 2 - 1, this.Height - offset * 2 - 1);
-            e.Graphics.DrawRectangle(new Pen(this.ForeColor), bond);
+            using (Pen pen = new Pen(this.ForeColor))
+            using (SolidBrush brush = new SolidBrush(this.Value))
+            {
+                e.Graphics.DrawRectangle(pen, bond);
 
-            e.Graphics.FillRectangle(new SolidBrush(this.Value), valueRct);
-            e.Graphics.DrawRectangle(new Pen(this.ForeColor), valueRct);
+                e.Graphics.FillRectangle(brush, valueRct);
+                e.Graphics.DrawRectangle(pen, valueRct);
+            }
         }
         protected override void OnMouseClick(System.Windows.Forms.MouseEventArgs e)
         {
@@ -131,7 +135,7 @@ namespace Norritor.Team.Controls
         protected virtual void OnColorChanged(EventArgs e)
         {
             if (colorChanged != null)
-                colorChanged(null, e);
+                colorChanged(this, e);
         }
 
         #region INotifyPropertyChanged Members

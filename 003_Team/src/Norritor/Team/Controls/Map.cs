@@ -127,8 +127,9 @@ namespace Norritor.Team.Controls
                 _CellsCount = value;
                 SetCells();
                 // No brush rebuild is needed, because the tile depends only on CellSize; the
-                // control is just resized to the new number of cells.
+                // control is just resized to the new number of cells and repainted.
                 OnResize(EventArgs.Empty);
+                this.Invalidate();
             }
         }
 
@@ -165,8 +166,7 @@ namespace Norritor.Team.Controls
         /// </summary>
         public Map()
         {
-            // Registered for the whole application; the finalizer is the only place that removes
-            // this filter.
+            // Registered for the whole application; Dispose and the finalizer remove this filter.
             System.Windows.Forms.Application.AddMessageFilter(this);
             // Повышает качество вывода на экран ,и за счет разбивки на "сегменты изображение", позволяет избежать мерцания изображения.
             this.DoubleBuffered = true;
@@ -259,7 +259,8 @@ namespace Norritor.Team.Controls
         {
             // Width - 1 and Height - 1 keep the one-pixel outline inside the control, since
             // DrawRectangle draws its right and bottom edges on those coordinates.
-            g.DrawRectangle(new Pen(BorderColor), new Rectangle(0, 0, Width - 1, Height - 1));
+            using (Pen pen = new Pen(BorderColor))
+                g.DrawRectangle(pen, new Rectangle(0, 0, Width - 1, Height - 1));
         }
         /// <summary>
 		/// Создает текстурную кисть для отрисовки сетки карты.
@@ -274,9 +275,12 @@ namespace Norritor.Team.Controls
             // between neighbouring cells.
             gr.DrawLine(pen, CellSize.Width, 0, 0, 0);
             gr.DrawLine(pen, 0, CellSize.Height, 0, 0);
+            if (this.brush != null)
+                this.brush.Dispose();
             this.brush = new TextureBrush(bm);
             pen.Dispose();
             gr.Dispose();
+            bm.Dispose();
             // Because it resizes and invalidates here, every caller of CreateBrush, including the
             // constructor, leaves the control correctly sized and repainted.
             this.OnResize(EventArgs.Empty);
@@ -366,16 +370,37 @@ namespace Norritor.Team.Controls
 			// handled, and only while this control has focus.
 			if (this.Focused && (m.Msg == 256))
 			{
-				// WParam carries the key, and masking with Keys.KeyCode drops the modifier bits,
-				// so the KeyEventArgs holds only the key code.
-				Keys keyData = ( ( Keys ) ( ( int ) m.WParam.ToInt64() ) )  & Keys.KeyCode;
+				// WParam carries the key; the modifier keys held down are added to it.
+				Keys keyData = ( ( ( Keys ) ( ( int ) m.WParam.ToInt64() ) )  & Keys.KeyCode ) | Control.ModifierKeys;
 				this.OnKeyDown(new KeyEventArgs(keyData));
 			}
 			// Returning false lets the message continue to its normal target after OnKeyDown has
-			// run.
+			// run, so shortcut and dialog keys still work; ProcessKeyMessage keeps it from
+			// raising KeyDown a second time.
 			return false;
 		}
         #endregion
+        /// <summary>
+        /// KeyDown has been raised by <see cref="PreFilterMessage"/> already.
+        /// </summary>
+        protected override bool ProcessKeyMessage(ref Message m)
+        {
+            if (m.Msg == 256)
+                return true;
+            return base.ProcessKeyMessage(ref m);
+        }
+        /// <summary>
+        /// Removes the message filter and frees the texture brush.
+        /// </summary>
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing)
+            {
+                Application.RemoveMessageFilter(this);
+                this.brush.Dispose();
+            }
+            base.Dispose(disposing);
+        }
         /// <summary>
         /// Модуль финализации классе, имитирующего IDispose.
         /// </summary>

@@ -66,7 +66,7 @@ namespace Norritor.Team.Controls
         }
         private void DoShowFlare()
         {
-            if (!m_effectStarted && m_valueRectangle != Rectangle.Empty)
+            if (!m_effectStarted && m_valueRectangle != Rectangle.Empty && IsHandleCreated)
             {
                 m_effectStarted = true;
                 m_gradientRectangle = m_valueRectangle;
@@ -75,13 +75,15 @@ namespace Norritor.Team.Controls
                 m_gradientRectangle.X -= flareWidth;
                 do
                 {
-                    Invalidate();
-                    m_gradientRectangle.X += 5;
+                    // The control and the flare it paints are touched on the UI thread only, and
+                    // only while the control has its window.
+                    BeginInvoke(new MethodInvoker(delegate { Invalidate(); m_gradientRectangle.X += 5; }));
                     Thread.Sleep(FlareSpeed);
                 }
-                while (Disposing || m_gradientRectangle.X < m_valueRectangle.X + m_valueRectangle.Width);
+                while (IsHandleCreated && m_gradientRectangle.X < m_valueRectangle.X + m_valueRectangle.Width);
                 m_effectStarted = false;
-                Invalidate();
+                if (IsHandleCreated)
+                    BeginInvoke(new MethodInvoker(Invalidate));
             }
         }
         protected override Size DefaultSize
@@ -248,6 +250,8 @@ namespace Norritor.Team.Controls
             Rectangle newRTC = this.ClientRectangle;
             newRTC.Width -= 1;
             newRTC.Height -= 1;
+            if (m_borderPath != null)
+                m_borderPath.Dispose();
             m_borderPath = CreateRoundedRectanglePath(newRTC, 2);
             base.OnResize(e);
         }
@@ -255,6 +259,8 @@ namespace Norritor.Team.Controls
         {
             if (m_borderPath != null)
                 m_borderPath.Dispose();
+            m_stringFormat.Dispose();
+            m_flareTimer.Dispose();
             base.Dispose(disposing);
         }
         protected override void OnPaint(PaintEventArgs e)

@@ -22,6 +22,7 @@ namespace Norritor.Team.Core.Renderers.Office2007
         /// <param name="properties"></param>
         protected override void PreFilterProperties(System.Collections.IDictionary properties)
         {
+            base.PreFilterProperties(properties);
             // Removing the entry only hides it at design time; the property itself still exists on
             // the panel.
             properties.Remove("BorderStyle");

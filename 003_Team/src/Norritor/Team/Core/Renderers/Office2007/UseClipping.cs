@@ -16,6 +16,7 @@ namespace Norritor.Team.Core.Renderers.Office2007
             Region newre = _old.Clone();
             newre.Intersect(path);
             _g.Clip = newre;
+            newre.Dispose();
         }
         public UseClipping(Graphics g, Region region)
         {
@@ -24,11 +25,13 @@ namespace Norritor.Team.Core.Renderers.Office2007
             Region newre = _old.Clone();
             newre.Intersect(region);
             _g.Clip = newre;
+            newre.Dispose();
         }
 
         public void Dispose()
         {
             _g.Clip = _old;
+            _old.Dispose();
         }
 
        
