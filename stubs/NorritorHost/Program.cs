@@ -61,7 +61,8 @@ namespace NorritorHost
             Controls.Add(toolPanel);
             Controls.Add(mainMenu);
             Controls.Add(statusBar);
-            MainMenuStrip = mainMenu;
+            // MainMenuStrip stays unset: the plugins merge their menus by hand, and Mono's own MDI
+            // merge would revert the game's menu before the game does.
 
             LoadPlugins();
         }

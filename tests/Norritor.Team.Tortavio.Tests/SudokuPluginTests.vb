@@ -1,4 +1,5 @@
 Imports Norritor.Team.Core
+Imports Norritor.Team.Tortavio.Controls
 Imports Norritor.Team.Tortavio.Forms
 Imports Norritor.Team.Tortavio.Games.Sudoku
 Imports Norritor.Team.Tortavio.Plugins
@@ -163,6 +164,32 @@ Public Class SudokuPluginTests
             Assert.EndsWith("1.0.0.0", Find(Of Label)(about, "labelVersion").Text)
             Assert.Equal("Copyright © TORTAVIO, 2008", Find(Of Label)(about, "labelCopyright").Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutClosedWhileEffectPlaysEndsItQuietly()
+        Dim about As New frmAbout()
+        about.Show()
+        Dim box As ImageEx = Find(Of ImageEx)(about, "imageEx1")
+        ' Plays an effect as ShowEffect's worker thread does, on a thread that keeps what it throws.
+        Dim failure As Exception = Nothing
+        Dim worker As New Threading.Thread(
+            Sub()
+                Try
+                    GetType(ImageEx).GetMethod("doWork", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, New Object() {ImageEffects.UpDown})
+                Catch ex As Reflection.TargetInvocationException
+                    failure = ex.InnerException
+                End Try
+            End Sub)
+        worker.Start()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+        Next
+        about.Close()
+        While worker.IsAlive
+            Application.DoEvents()
+        End While
+        Assert.Null(failure)
     End Sub
 
     <Fact>

@@ -11,6 +11,7 @@ Namespace Controls
 		Private resultBytes As Byte()
 		Private bytesCount, imageWidth, imageHeight As Integer
 		Private bitmapBound As Rectangle = Rectangle.Empty
+		Private worker As Thread
 
 		Public Sub New()
 			MyBase.New()
@@ -55,26 +56,32 @@ Namespace Controls
 		End Sub
 
 		Public Sub ShowEffect(ByVal effect As ImageEffects)
-			If bitmapBytes Is Nothing Then Return
-			Dim t As New Thread(New ParameterizedThreadStart(AddressOf doWork))
-			t.Start(effect)
+			' An effect still playing is not disturbed by a second one.
+			If bitmapBytes Is Nothing OrElse (worker IsNot Nothing AndAlso worker.IsAlive) Then Return
+			worker = New Thread(New ParameterizedThreadStart(AddressOf doWork))
+			worker.Start(effect)
 		End Sub
 
 		Private Delegate Sub ShowImageCallback()
 
 		Private Sub ShowImage()
 			' doWork runs on its own thread. Invoke waits, so each frame is drawn before the
-			' worker copies more pixels.
+			' worker copies more pixels. Once the box is closed, the frames left are dropped.
 			If Me.InvokeRequired = True Then
 				Dim cb As New ShowImageCallback(AddressOf Me.ShowImage)
-				Me.Invoke(cb)
+				Try
+					Me.Invoke(cb)
+				Catch ex As InvalidOperationException
+				End Try
 			Else
 				Dim bx As New Bitmap(imageWidth, imageHeight)
 				Dim bmpData As BitmapData = bx.LockBits(bitmapBound, ImageLockMode.WriteOnly, bx.PixelFormat)
 				Dim scanA As IntPtr = bmpData.Scan0
 				Marshal.Copy(resultBytes, 0, scanA, bytesCount)
 				bx.UnlockBits(bmpData)
+				Dim previous As Image = MyBase.Image
 				Me.Image = bx
+				If previous IsNot Nothing Then previous.Dispose()
 				Application.DoEvents()
 			End If
 		End Sub

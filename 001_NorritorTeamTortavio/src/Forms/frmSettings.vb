@@ -27,13 +27,17 @@ Friend Partial Class frmSettings
     End Sub
 
     Private Sub labelReset_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        labelReset.Font = New Font(labelReset.Font, FontStyle.Underline)
+        Dim previous As Font = labelReset.Font
+        labelReset.Font = New Font(previous, FontStyle.Underline)
+        previous.Dispose()
         labelReset.ForeColor = Color.Red
     End Sub
 
     Private Sub labelReset_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Restores the regular font and Navy colour the designer gives the label.
-        labelReset.Font = New Font(labelReset.Font, FontStyle.Regular)
+        Dim previous As Font = labelReset.Font
+        labelReset.Font = New Font(previous, FontStyle.Regular)
+        previous.Dispose()
         labelReset.ForeColor = Color.Navy
     End Sub
 End Class

@@ -164,6 +164,7 @@ Namespace Forms
             If Not initButton Is Nothing Then
                 initButton.Enabled = True
             End If
+            RemoveHandler m_Settings.PropertyChanged, AddressOf Me.settings_PropertyChanged
 			If Not rootMenu Is Nothing Then
 				AppHelper.MainMenu.Items.Remove(rootMenu)
 			End If
@@ -235,10 +236,12 @@ Namespace Forms
                 Case MenuItems.Settings
                     dialog = New frmSettings()
                     dialog.ShowDialog()
+                    dialog.Dispose()
                     Game.Invalidate()
                 Case MenuItems.Results
                     dialog = New frmResults()
                     dialog.ShowDialog()
+                    dialog.Dispose()
                 Case MenuItems.OneStep
                     If IsGameStarted Then
                         isHint = True
@@ -269,6 +272,7 @@ Namespace Forms
                 Case MenuItems.About
                     dialog = New frmAbout()
                     dialog.ShowDialog()
+                    dialog.Dispose()
             End Select
         End Sub
 
@@ -298,7 +302,7 @@ Namespace Forms
 				Next
 				If record Is Nothing Then
 					record = New Result()
-					record.Level = Game.Level
+					record.Level = recordLevel
 					m_Settings.Results.Add(record)
 				End If
 				record.Value = time.Ticks
