@@ -104,11 +104,7 @@ Friend Class TestBoard
     End Sub
 
     Public Function Values() As Integer()
-        Dim result As Integer() = New Integer(80) {}
-        For i As Integer = 0 To 80
-            result(i) = Cells(i).Value
-        Next
-        Return result
+        Return Cells.Select(Function(c) c.Value).ToArray()
     End Function
 End Class
 
