@@ -28,8 +28,7 @@ namespace Norritor.Team.Controls
                 // Row-major index: with width 10, col 3 and row 2 give 2 * 10 + 3 = 23; the width
                 // is the one captured at construction.
                 Int32 index = row * cellsCount.Width + col;
-                Cell c = (Cell)base[index];
-                return c;
+                return base[index];
             }
         }
     }

@@ -106,29 +106,29 @@ namespace Norritor.Team.Controls
         protected override void OnPaint(PaintEventArgs e)
         {            
             base.OnPaint(e);
-            Rectangle bond = new Rectangle(0, 0,this.Width-1,this.Height-1);
-            Rectangle valueRct = new Rectangle(offset, offset, this.Width - offset * 2 - 1, this.Height - offset * 2 - 1);
+            Rectangle bounds = new Rectangle(0, 0,this.Width-1,this.Height-1);
+            Rectangle valueBounds = new Rectangle(offset, offset, this.Width - offset * 2 - 1, this.Height - offset * 2 - 1);
             using (Pen pen = new Pen(this.ForeColor))
             using (SolidBrush brush = new SolidBrush(this.Value))
             {
-                e.Graphics.DrawRectangle(pen, bond);
+                e.Graphics.DrawRectangle(pen, bounds);
 
-                e.Graphics.FillRectangle(brush, valueRct);
-                e.Graphics.DrawRectangle(pen, valueRct);
+                e.Graphics.FillRectangle(brush, valueBounds);
+                e.Graphics.DrawRectangle(pen, valueBounds);
             }
         }
         protected override void OnMouseClick(System.Windows.Forms.MouseEventArgs e)
         {
             base.OnMouseClick(e);
-            using (ColorDialog colord = new ColorDialog())
+            using (ColorDialog colorDialog = new ColorDialog())
             {
-                colord.Color = this.Value;
-                colord.AllowFullOpen = this.AllowFullOpen;
-                colord.FullOpen = this.FullOpen;
-                colord.SolidColorOnly = this.SolidColorOnly;
-                if (colord.ShowDialog() == System.Windows.Forms.DialogResult.OK)
+                colorDialog.Color = this.Value;
+                colorDialog.AllowFullOpen = this.AllowFullOpen;
+                colorDialog.FullOpen = this.FullOpen;
+                colorDialog.SolidColorOnly = this.SolidColorOnly;
+                if (colorDialog.ShowDialog() == System.Windows.Forms.DialogResult.OK)
                 {
-                    this.Value = colord.Color;
+                    this.Value = colorDialog.Color;
                 }
             }
         }

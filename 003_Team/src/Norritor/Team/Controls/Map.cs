@@ -37,7 +37,7 @@ namespace Norritor.Team.Controls
         /// </summary>
         protected const Int32 Offset = 5;
 
-        private CellEventHandler h;
+        private CellEventHandler cellClick;
         /// <summary>
         /// Texture brush holding one cell's top and left grid lines; it is replaced whenever
         /// CellSize or GridColor changes.
@@ -48,8 +48,8 @@ namespace Norritor.Team.Controls
         /// </summary>
         public event CellEventHandler CellClick
         {
-            add { lock (this) { h += value; } }
-            remove { lock (this) { h -= value; } }
+            add { lock (this) { cellClick += value; } }
+            remove { lock (this) { cellClick -= value; } }
         }
 
         private System.Drawing.Color _BorderColor = Color.LightSteelBlue;
@@ -267,8 +267,7 @@ namespace Norritor.Team.Controls
 		/// </summary>
         private void CreateBrush()
         {
-            Size szCell = CellSize;
-            Bitmap bm = new Bitmap(szCell.Width, CellSize.Height);
+            Bitmap bm = new Bitmap(CellSize.Width, CellSize.Height);
             Graphics gr = Graphics.FromImage(bm);
             Pen pen = new Pen(GridColor);
             // Only the top and left edges of each tile are drawn; tiling supplies the lines
@@ -349,8 +348,8 @@ namespace Norritor.Team.Controls
         /// </param>
         protected virtual void OnCellClick(CellEventArgs e)
         {
-            if (this.h != null)
-                this.h(this, e);
+            if (this.cellClick != null)
+                this.cellClick(this, e);
             // Focus is taken after the handlers run, so later key presses pass the Focused check
             // in PreFilterMessage.
             this.Focus();
@@ -371,7 +370,7 @@ namespace Norritor.Team.Controls
 			if (this.Focused && (m.Msg == 256))
 			{
 				// WParam carries the key; the modifier keys held down are added to it.
-				Keys keyData = ( ( ( Keys ) ( ( int ) m.WParam.ToInt64() ) )  & Keys.KeyCode ) | Control.ModifierKeys;
+				Keys keyData = ((Keys)m.WParam.ToInt64() & Keys.KeyCode) | Control.ModifierKeys;
 				this.OnKeyDown(new KeyEventArgs(keyData));
 			}
 			// Returning false lets the message continue to its normal target after OnKeyDown has

@@ -247,12 +247,12 @@ namespace Norritor.Team.Controls
             if (this.Height < 12)
                 this.Height = 12;
             m_Bound = new Rectangle(3, 3, this.Width - 4, this.Height - 4);
-            Rectangle newRTC = this.ClientRectangle;
-            newRTC.Width -= 1;
-            newRTC.Height -= 1;
+            Rectangle borderBounds = this.ClientRectangle;
+            borderBounds.Width -= 1;
+            borderBounds.Height -= 1;
             if (m_borderPath != null)
                 m_borderPath.Dispose();
-            m_borderPath = CreateRoundedRectanglePath(newRTC, 2);
+            m_borderPath = CreateRoundedRectanglePath(borderBounds, 2);
             base.OnResize(e);
         }
         protected override void Dispose(bool disposing)
@@ -292,14 +292,14 @@ namespace Norritor.Team.Controls
             {
                 using (SolidBrush brush = new SolidBrush(this.ForeColor))
                 {
-                    double scale = (double)(this.Value - this.Minimum) / (double)(this.Maximum - this.Minimum);
+                    double scale = (double)(this.Value - this.Minimum) / (this.Maximum - this.Minimum);
                     graphics.DrawString(((int)(scale * 100)).ToString() + "%", Font, brush, ClientRectangle, m_stringFormat);
                 }
             }
         }
         private void DrawBar(Graphics graphics)
         {
-            double scale = (double)(this.Value - this.Minimum) / (double)(this.Maximum - this.Minimum);
+            double scale = (double)(this.Value - this.Minimum) / (this.Maximum - this.Minimum);
             int valueWidth = (int)(m_Bound.Width * scale);
 
             if (valueWidth != 0)

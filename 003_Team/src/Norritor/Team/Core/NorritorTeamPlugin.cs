@@ -322,10 +322,10 @@ namespace Norritor.Team.Core
             ToolStripPanelRow row = panel.PointToRow(this.MainToolBar.Location);
             // Takes the rightmost control of the main toolbar's row, the last entry in that row's
             // Controls array.
-            Control lastcontrol = row.Controls[((ToolStripPanelRow)row).Controls.Length - 1];
+            Control lastControl = row.Controls[row.Controls.Length - 1];
             // Joins the new strip just to its right at the same top; for example, a last control
             // at Left 100 with Width 200 places the new strip at x = 300.
-            panel.Join(toolStripToDrag, lastcontrol.Left + lastcontrol.Width, lastcontrol.Top);
+            panel.Join(toolStripToDrag, lastControl.Left + lastControl.Width, lastControl.Top);
        }
         /// <summary>
         /// Создает инициализирующую кнопку.

@@ -52,7 +52,7 @@ namespace Norritor.Team.Core.Forms
         /// Backing delegate for WindowStateChanged; add and remove lock on the form instance so
         /// that concurrent subscriptions do not lose handlers.
         /// </summary>
-        private EventHandler h;
+        private EventHandler windowStateChanged;
         private IContainer components;
         /// <summary>
         /// Наступает при изменении свойства <see cref="Form.WindowState">WindowState</see>.
@@ -62,12 +62,12 @@ namespace Norritor.Team.Core.Forms
             add
             {
                 lock (this)
-                    h += value;
+                    windowStateChanged += value;
             }
             remove
             {
                 lock (this)
-                    h -= value;
+                    windowStateChanged -= value;
             }
         }
         /// <summary>
@@ -220,8 +220,8 @@ namespace Norritor.Team.Core.Forms
             // merge runs before subscribers are notified.
             if (this.MergeStyle == MergeStripStyle.Maximized)
                 this.MergeStrips(this.WindowState == FormWindowState.Maximized);
-            if (this.h != null)
-                this.h(this, e);
+            if (this.windowStateChanged != null)
+                this.windowStateChanged(this, e);
         }
         /// <summary>
 		/// Интегрирует текущую тулстрипу в связке с <see cref="IAppHelper.ToolBar">ToolBar</see> основного приложения: на активацию этой формы и обратно вытащить в текущую MDI форму.

@@ -13,19 +13,19 @@ namespace Norritor.Team.Core.Renderers.Office2007
         {
             this._g = g;
             _old = g.Clip;
-            Region newre = _old.Clone();
-            newre.Intersect(path);
-            _g.Clip = newre;
-            newre.Dispose();
+            Region newRegion = _old.Clone();
+            newRegion.Intersect(path);
+            _g.Clip = newRegion;
+            newRegion.Dispose();
         }
         public UseClipping(Graphics g, Region region)
         {
             this._g = g;
             _old = g.Clip;
-            Region newre = _old.Clone();
-            newre.Intersect(region);
-            _g.Clip = newre;
-            newre.Dispose();
+            Region newRegion = _old.Clone();
+            newRegion.Intersect(region);
+            _g.Clip = newRegion;
+            newRegion.Dispose();
         }
 
         public void Dispose()
