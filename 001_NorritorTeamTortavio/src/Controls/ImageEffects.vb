@@ -1,7 +1,3 @@
-#Region " Namespaces "
-
-#End Region
-
 Namespace Controls
 
     ''' <summary>

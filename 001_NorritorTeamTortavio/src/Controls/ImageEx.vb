@@ -49,8 +49,7 @@ Namespace Controls
 			bytesCount = Me.Image.Width * Me.Image.Height * 4
 			bitmapBytes = New Byte(bytesCount - 1) {}
 			Dim bmpData As BitmapData = b.LockBits(bitmapBound, ImageLockMode.ReadOnly, b.PixelFormat)
-			Dim scanA As IntPtr = bmpData.Scan0
-			Marshal.Copy(scanA, bitmapBytes, 0, bytesCount)
+			Marshal.Copy(bmpData.Scan0, bitmapBytes, 0, bytesCount)
 			b.UnlockBits(bmpData)
 			b.Dispose()
 		End Sub
@@ -67,20 +66,19 @@ Namespace Controls
 		Private Sub ShowImage()
 			' doWork runs on its own thread. Invoke waits, so each frame is drawn before the
 			' worker copies more pixels. Once the box is closed, the frames left are dropped.
-			If Me.InvokeRequired = True Then
-				Dim cb As New ShowImageCallback(AddressOf Me.ShowImage)
+			If Me.InvokeRequired Then
+				Dim callback As New ShowImageCallback(AddressOf Me.ShowImage)
 				Try
-					Me.Invoke(cb)
+					Me.Invoke(callback)
 				Catch ex As InvalidOperationException
 				End Try
 			Else
-				Dim bx As New Bitmap(imageWidth, imageHeight)
-				Dim bmpData As BitmapData = bx.LockBits(bitmapBound, ImageLockMode.WriteOnly, bx.PixelFormat)
-				Dim scanA As IntPtr = bmpData.Scan0
-				Marshal.Copy(resultBytes, 0, scanA, bytesCount)
-				bx.UnlockBits(bmpData)
+				Dim frame As New Bitmap(imageWidth, imageHeight)
+				Dim bmpData As BitmapData = frame.LockBits(bitmapBound, ImageLockMode.WriteOnly, frame.PixelFormat)
+				Marshal.Copy(resultBytes, 0, bmpData.Scan0, bytesCount)
+				frame.UnlockBits(bmpData)
 				Dim previous As Image = MyBase.Image
-				Me.Image = bx
+				Me.Image = frame
 				If previous IsNot Nothing Then previous.Dispose()
 				Application.DoEvents()
 			End If
@@ -90,30 +88,29 @@ Namespace Controls
 			Dim effect As ImageEffects = DirectCast(data, ImageEffects)
 			resultBytes = New Byte(bytesCount - 1) {}
 			Dim rand As New Random(DateTime.Now.Millisecond)
-			Dim coun As Integer = 0
+			Dim frameStep As Integer = 0
 			Select Case effect
 				Case ImageEffects.Sand
 					' The box refreshes about 500 times whatever the size: 5,000 pixels gives a
 					' frame every 10. Max keeps the divisor at least 1 for images under 500
 					' pixels.
-					coun = Math.Max(1, imageWidth * imageHeight \ 500)
-					Dim bb As Integer() = New Integer(imageWidth * imageHeight - 1) {}
-					Dim num As Integer = 0
-					For i As Integer = 0 To bb.Length - 1
-						bb(i) = i * 4
+					frameStep = Math.Max(1, imageWidth * imageHeight \ 500)
+					Dim offsets As Integer() = New Integer(imageWidth * imageHeight - 1) {}
+					For i As Integer = 0 To offsets.Length - 1
+						offsets(i) = i * 4
 					Next i
-					num = bb.Length
+					Dim remaining As Integer = offsets.Length
 					Do
 						' This picks an unrevealed offset and moves the last one into its slot, so
 						' every pixel is copied exactly once.
-						Dim id As Integer = rand.[Next](0, num)
-						CopyPixel(bb(id))
-						num -= 1
-						bb(id) = bb(num)
-						If num Mod coun = 0 Then
+						Dim id As Integer = rand.[Next](0, remaining)
+						CopyPixel(offsets(id))
+						remaining -= 1
+						offsets(id) = offsets(remaining)
+						If remaining Mod frameStep = 0 Then
 							ShowImage()
 						End If
-					Loop While num > 0
+					Loop While remaining > 0
 				Case ImageEffects.UpDown
 					For i As Integer = 0 To imageHeight - 1
 						CopyRow(i)
@@ -145,16 +142,16 @@ Namespace Controls
 
 		Private Sub Test()
 			resultBytes = New Byte(bytesCount - 1) {}
-			Dim c As Integer = 30
-			For tc As Integer = 0 To c - 1
+			Dim passes As Integer = 30
+			For pass As Integer = 0 To passes - 1
 				' Thirty interleaved passes show rows 0, 30, 60..., then 1, 31, 61..., until every
 				' row is shown.
-				For i As Integer = tc To imageHeight - 1 Step c
+				For i As Integer = pass To imageHeight - 1 Step passes
 					CopyRow(i)
 					ShowImage()
 				Next i
 
-			Next tc
+			Next pass
 		End Sub
 
 

@@ -121,9 +121,9 @@ Namespace Forms
 
 		Private Sub imageEx1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 			' Effects play in ImageEffects value order, wrapping to the first after the last.
-			Dim ef As ImageEffects() = DirectCast([Enum].GetValues(GetType(ImageEffects)), ImageEffects())
-			imageEx1.ShowEffect(ef(index))
-			index = If(index + 1 = ef.Length, 0, index + 1)
+			Dim effects As ImageEffects() = DirectCast([Enum].GetValues(GetType(ImageEffects)), ImageEffects())
+			imageEx1.ShowEffect(effects(index))
+			index = If(index + 1 = effects.Length, 0, index + 1)
 		End Sub
 
 	End Class
