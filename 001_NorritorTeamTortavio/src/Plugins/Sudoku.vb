@@ -82,11 +82,11 @@ Namespace Plugins
                     ' The 16-pixel icon uses its own resource instead of being scaled.
                     Return App16
                 Case ImageSize.Normal
-                    s = New System.Drawing.Size(24, 24)
+                    s = New System.Drawing.Size(ImageSize.Normal, ImageSize.Normal)
                 Case ImageSize.Large
-                    s = New System.Drawing.Size(32, 32)
+                    s = New System.Drawing.Size(ImageSize.Large, ImageSize.Large)
                 Case ImageSize.Great
-                    s = New System.Drawing.Size(48, 48)
+                    s = New System.Drawing.Size(ImageSize.Great, ImageSize.Great)
             End Select
 
             ' Other sizes get a new bitmap scaled from App64 on every call, e.g. Large gives a
